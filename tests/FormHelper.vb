@@ -1,0 +1,40 @@
+Imports Microsoft.Win32
+Imports FileRS.FileRSLogic
+
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Shows the real frmMain with no stored settings and answers its message boxes.
+''' </summary>
+Friend Module FormHelper
+    Friend Function ShowMain(Optional ByVal blnClearSettings As Boolean = True) As frmMain
+        If blnClearSettings Then Registry.CurrentUser.DeleteSubKeyTree("Software\JALVAVIO-Soft\FileRS", False)
+        Dim oForm As New frmMain
+        oForm.Show()
+        Application.DoEvents()
+        Return oForm
+    End Function
+
+    ''' <summary>
+    ''' Runs oAction while a timer answers every message box: questions ("Otázka") with
+    ''' oAnswer, all others with OK. Returns each box as "caption: text".
+    ''' </summary>
+    Friend Function Answering(ByVal oAnswer As DialogResult, ByVal oAction As Action) As List(Of String)
+        Dim lstBoxes As New List(Of String)
+        Using oTimer As New Timer With {.Interval = 50}
+            AddHandler oTimer.Tick, Sub()
+                                        For Each oForm As Form In Application.OpenForms
+                                            If oForm.GetType.Name = "MessageBoxForm" AndAlso oForm.DialogResult = DialogResult.None Then
+                                                Dim oField = oForm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                                lstBoxes.Add(oForm.Text & ": " & CStr(oField.GetValue(oForm)))
+                                                oForm.DialogResult = If(oForm.Text = "Otázka", oAnswer, DialogResult.OK)
+                                                Exit For
+                                            End If
+                                        Next
+                                    End Sub
+            oTimer.Start()
+            oAction()
+        End Using
+        Return lstBoxes
+    End Function
+End Module
