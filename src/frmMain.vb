@@ -252,7 +252,7 @@ Public Class frmMain
                         ' Base name of the source without folder or extension. Example:
                         ' C:\in\movie.avi gives movie, and the pieces become movie1.___,
                         ' movie2.___ and so on.
-                        Dim strAName As String = oFile.FullName.Substring(oFile.FullName.LastIndexOf("\"))
+                        Dim strAName As String = oFile.FullName.Substring(oFile.FullName.LastIndexOf(IO.Path.DirectorySeparatorChar))
                         strAName = strAName.Substring(1, strAName.Length - oFile.Extension.Length - 1)
                         Dim oInfoFile As clsInfoFile
                         If chkSaveInfoFile.Checked Then

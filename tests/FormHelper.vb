@@ -4,7 +4,7 @@ Imports FileRS.FileRSLogic
 <Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Shows the real frmMain with no stored settings and answers its message boxes.
+''' Shows the real frmMain with no stored settings, answers its message boxes and makes test files.
 ''' </summary>
 Friend Module FormHelper
     Friend Function ShowMain(Optional ByVal blnClearSettings As Boolean = True) As frmMain
@@ -36,5 +36,16 @@ Friend Module FormHelper
             oAction()
         End Using
         Return lstBoxes
+    End Function
+
+    ''' <summary>A new empty folder under the temp path.</summary>
+    Friend Function NewFolder() As String
+        Return IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "FileRSTests", Guid.NewGuid.ToString("N"))).FullName
+    End Function
+
+    ''' <summary>Writes intLength bytes that differ from piece to piece and returns the path.</summary>
+    Friend Function MakeFile(ByVal strPath As String, ByVal intLength As Integer) As String
+        IO.File.WriteAllBytes(strPath, Enumerable.Range(0, intLength).Select(Function(i) CByte((i * 7 + i \ 1000) Mod 256)).ToArray())
+        Return strPath
     End Function
 End Module
