@@ -608,6 +608,7 @@ Public Class frmMain
             .SelectedIndex = .Items.Count - 1
         End With
         txtNewFile.Text = String.Empty
+        btnRemove.Enabled = True
         SetEnabledJoin()
     End Sub
 

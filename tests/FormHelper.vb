@@ -48,4 +48,15 @@ Friend Module FormHelper
         IO.File.WriteAllBytes(strPath, Enumerable.Range(0, intLength).Select(Function(i) CByte((i * 7 + i \ 1000) Mod 256)).ToArray())
         Return strPath
     End Function
+
+    ''' <summary>Splits strSource into 10 kB pieces in strOut with an info file, answering Yes.</summary>
+    Friend Function Split(ByVal oForm As frmMain, ByVal strSource As String, ByVal strOut As String) As List(Of String)
+        oForm.tbcPanels.SelectedIndex = 0
+        oForm.txtFileToDrop.Text = strSource
+        oForm.txtDestinationFolder.Text = strOut
+        oForm.cboUnitSize.SelectedIndex = 1
+        oForm.nudSize.Value = 10
+        oForm.chkSaveInfoFile.Checked = True
+        Return Answering(DialogResult.Yes, AddressOf oForm.btnDrop.PerformClick)
+    End Function
 End Module

@@ -9,13 +9,7 @@ Public Class SplitTests
         Dim strSource = MakeFile(Path.Combine(strRoot, "movie.avi"), 25000)
         Dim strOut = Path.Combine(strRoot, "out")
         Using oForm = ShowMain()
-            oForm.txtFileToDrop.Text = strSource
-            oForm.txtDestinationFolder.Text = strOut
-            oForm.cboUnitSize.SelectedIndex = 1
-            oForm.nudSize.Value = 10
-            oForm.chkSaveInfoFile.Checked = True
-            Assert.Equal(strOut & "\movie.xml", oForm.txtSaveInfoFile.Text)
-            Dim lstBoxes = Answering(DialogResult.Yes, AddressOf oForm.btnDrop.PerformClick)
+            Dim lstBoxes = Split(oForm, strSource, strOut)
             Assert.Equal(2, lstBoxes.Count)
             Assert.StartsWith("Informace:", lstBoxes(1))
             Assert.Equal("", oForm.txtFileToDrop.Text)

@@ -1,0 +1,94 @@
+Imports System.IO
+Imports Xunit
+Imports FileRS.FileRSLogic
+
+Public Class JoinTests
+    <Fact>
+    Public Sub InfoFileJoinGivesBackTheOriginal()
+        Dim strRoot = NewFolder()
+        Dim strSource = MakeFile(Path.Combine(strRoot, "movie.avi"), 25000)
+        Dim strOut = Path.Combine(strRoot, "out")
+        Dim strTarget = Path.Combine(strRoot, "joined.avi")
+        Using oForm = ShowMain()
+            Split(oForm, strSource, strOut)
+            oForm.tbcPanels.SelectedIndex = 1
+            oForm.txtInfoFile.Text = Path.Combine(strOut, "movie.xml")
+            Assert.Empty(Answering(DialogResult.Yes, AddressOf oForm.btnReadInfoFile.PerformClick))
+            Assert.Equal(strOut & "\movie.avi", oForm.txtComposeFile.Text)
+            Assert.Equal({strOut & "\movie1.___", strOut & "\movie2.___", strOut & "\movie3.___"}, oForm.lstFiles.Items.Cast(Of String))
+            oForm.txtComposeFile.Text = strTarget
+            Assert.StartsWith("Informace:", Assert.Single(Answering(DialogResult.Yes, AddressOf oForm.btnJoin.PerformClick)))
+        End Using
+        Assert.Equal(File.ReadAllBytes(strSource), File.ReadAllBytes(strTarget))
+    End Sub
+
+    <Fact>
+    Public Sub HandMadeListJoinsInListOrder()
+        Dim strRoot = NewFolder()
+        Dim aPieces = {"a", "b", "c"}.Select(Function(s, i) MakeFile(Path.Combine(strRoot, s & ".___"), 100 + i)).ToArray()
+        Dim strTarget = Path.Combine(strRoot, "new", "joined.bin")
+        Using oForm = ShowMain()
+            oForm.tbcPanels.SelectedIndex = 1
+            For Each strPiece In aPieces
+                oForm.txtNewFile.Text = strPiece
+                oForm.btnAdd.PerformClick()
+            Next
+            Assert.Equal({True, False, True}, {oForm.btnUp.Enabled, oForm.btnDown.Enabled, oForm.btnRemove.Enabled})
+            oForm.btnUp.PerformClick()
+            Assert.Equal({True, True}, {oForm.btnUp.Enabled, oForm.btnDown.Enabled})
+            Assert.False(oForm.btnJoin.Enabled)
+            oForm.txtComposeFile.Text = strTarget
+            Dim lstBoxes = Answering(DialogResult.Yes, AddressOf oForm.btnJoin.PerformClick)
+            Assert.StartsWith("Otázka: Adresář", lstBoxes(0))
+            Assert.Equal({aPieces(0), aPieces(2), aPieces(1)}.SelectMany(AddressOf File.ReadAllBytes), File.ReadAllBytes(strTarget))
+
+            For Each strPiece In aPieces.Take(2)
+                oForm.txtNewFile.Text = strPiece
+                oForm.btnAdd.PerformClick()
+            Next
+            oForm.txtComposeFile.Text = strTarget
+            Assert.True(oForm.btnJoin.Enabled)
+            oForm.btnRemove.PerformClick()
+            Assert.Equal(aPieces(0), Assert.Single(oForm.lstFiles.Items))
+            Assert.False(oForm.btnJoin.Enabled)
+            oForm.btnRemove.PerformClick()
+            Assert.False(oForm.btnRemove.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub JoinStopsOnMissingPieceWrongSizeOrBadInfoFile()
+        Dim strRoot = NewFolder()
+        Dim strPiece = MakeFile(Path.Combine(strRoot, "a.___"), 100)
+        Dim strTarget = Path.Combine(strRoot, "joined.bin")
+        Using oForm = ShowMain()
+            oForm.tbcPanels.SelectedIndex = 1
+            For Each strFile In {strPiece, Path.Combine(strRoot, "gone.___")}
+                oForm.txtNewFile.Text = strFile
+                oForm.btnAdd.PerformClick()
+            Next
+            oForm.txtComposeFile.Text = strTarget
+            Assert.StartsWith("Chyba: Program nenašel soubor " & Path.Combine(strRoot, "gone.___") & " !", Assert.Single(Answering(DialogResult.Yes, AddressOf oForm.btnJoin.PerformClick)))
+            Assert.False(File.Exists(strTarget))
+
+            oForm.btnRemove.PerformClick()
+            oForm.txtNewFile.Text = strPiece
+            oForm.btnAdd.PerformClick()
+            MakeFile(strTarget, 5)
+            Assert.StartsWith("Otázka: Velký soubor", Assert.Single(Answering(DialogResult.No, AddressOf oForm.btnJoin.PerformClick)))
+            Assert.Equal(5, New FileInfo(strTarget).Length)
+
+            Dim oInfo As New clsInfoFile
+            oInfo.Create(Path.Combine(strRoot, "a.xml"), "a.bin", 200, 10, "kB")
+            oInfo.AddItem("a.___", 99, 1)
+            oInfo.Save()
+            oForm.txtInfoFile.Text = Path.Combine(strRoot, "a.xml")
+            Assert.Contains("Dílčí soubor a.___ má jinou než očekávanou velikost!", Assert.Single(Answering(DialogResult.No, AddressOf oForm.btnReadInfoFile.PerformClick)))
+            Assert.Equal(2, oForm.lstFiles.Items.Count)
+
+            oForm.txtInfoFile.Text = MakeFile(Path.Combine(strRoot, "bad.xml"), 50)
+            Assert.StartsWith("Chyba: Nepodařilo se načíst údaje", Assert.Single(Answering(DialogResult.Yes, AddressOf oForm.btnReadInfoFile.PerformClick)))
+            Assert.Equal(2, oForm.lstFiles.Items.Count)
+        End Using
+    End Sub
+End Class
