@@ -91,7 +91,8 @@ Partial Class frmAbout
         'frmAbout
         '
         Me.AcceptButton = Me.btnOk
-        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.btnOk
         Me.ClientSize = New System.Drawing.Size(392, 288)
         Me.Controls.Add(Me.picProgramLogo)

@@ -504,7 +504,8 @@ Partial Class frmMain
         '
         'frmMain
         '
-        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(496, 350)
         Me.Controls.Add(Me.tbcPanels)
         Me.Controls.Add(Me.pgbActual)

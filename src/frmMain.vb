@@ -645,7 +645,7 @@ Public Class frmMain
                     ' Size is set before the unit. Selecting kB afterwards lifts a value below 10
                     ' to the kB minimum.
                     nudSize.Value = CInt(.GetValue(cstrROHowMany, cintMinKB))
-                    tbcPanels.TabIndex = CInt(.GetValue(cstrROActivePanel, 0))
+                    tbcPanels.SelectedIndex = CInt(.GetValue(cstrROActivePanel, 0))
                     cboUnitSize.SelectedIndex = CInt(.GetValue(cstrROUnit, 0))
                 End If
                 .Close()
@@ -705,7 +705,7 @@ Public Class frmMain
         If Not oOptionsKey Is Nothing Then
             oRegistryKey = oOptionsKey
             With oRegistryKey
-                .SetValue(cstrROActivePanel, tbcPanels.TabIndex.ToString)
+                .SetValue(cstrROActivePanel, tbcPanels.SelectedIndex.ToString)
                 ' Stored as an index, so it depends on the MB-then-kB item order.
                 .SetValue(cstrROUnit, cboUnitSize.SelectedIndex)
                 .SetValue(cstrROHowMany, nudSize.Value.ToString)
@@ -814,6 +814,10 @@ Public Class frmMain
     End Function
 
     Private Sub SetDivideMenuText()
+        ' The whole submenu is hidden while slot 0 is empty. Slots 2 to 5 hide individually, so
+        ' only filled slots can be clicked. The submenu is set first, as Mono's MenuItem
+        ' passes a change of Visible on to the items under it.
+        mniDropFiles.Visible = (aDivideFiles(0) <> String.Empty)
         mniDrop1.Text = GetMenuText(aDivideFiles(0))
         With mniDrop2
             .Text = GetMenuText(aDivideFiles(1))
@@ -831,12 +835,10 @@ Public Class frmMain
             .Text = GetMenuText(aDivideFiles(4))
             .Visible = (aDivideFiles(4) <> String.Empty)
         End With
-        ' The whole submenu is hidden while slot 0 is empty. Slots 2 to 5 hide individually, so
-        ' only filled slots can be clicked.
-        mniDropFiles.Visible = (aDivideFiles(0) <> String.Empty)
     End Sub
 
     Private Sub SetUnionMenuText()
+        mniCombineFiles.Visible = (aUnionFiles(0) <> String.Empty)
         mniCombine1.Text = GetMenuText(aUnionFiles(0))
         With mniCombine2
             .Text = GetMenuText(aUnionFiles(1))
@@ -854,7 +856,6 @@ Public Class frmMain
             .Text = GetMenuText(aUnionFiles(4))
             .Visible = (aUnionFiles(4) <> String.Empty)
         End With
-        mniCombineFiles.Visible = (aUnionFiles(0) <> String.Empty)
     End Sub
 
     Private Sub SelectFileToDrop(ByVal intWhich As Integer)
