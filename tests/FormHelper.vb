@@ -17,7 +17,8 @@ Friend Module FormHelper
 
     ''' <summary>
     ''' Runs oAction while a timer answers every message box: questions ("Otázka") with
-    ''' oAnswer, all others with OK. Returns each box as "caption: text".
+    ''' oAnswer, all others with OK. Returns each box as "caption: text" (Mono's MessageBoxForm keeps
+    ''' its text in the field msgbox_text).
     ''' </summary>
     Friend Function Answering(ByVal oAnswer As DialogResult, ByVal oAction As Action) As List(Of String)
         Dim lstBoxes As New List(Of String)
