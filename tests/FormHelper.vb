@@ -60,4 +60,13 @@ Friend Module FormHelper
         oForm.chkSaveInfoFile.Checked = True
         Return Answering(DialogResult.Yes, AddressOf oForm.btnDrop.PerformClick)
     End Function
+
+    ''' <summary>Selects the join tab and adds each piece through txtNewFile and btnAdd.</summary>
+    Friend Sub AddPieces(ByVal oForm As frmMain, ByVal ParamArray aPaths() As String)
+        oForm.tbcPanels.SelectedIndex = 1
+        For Each strPath In aPaths
+            oForm.txtNewFile.Text = strPath
+            oForm.btnAdd.PerformClick()
+        Next
+    End Sub
 End Module

@@ -28,11 +28,7 @@ Public Class JoinTests
         Dim aPieces = {"a", "b", "c"}.Select(Function(s, i) MakeFile(Path.Combine(strRoot, s & ".___"), 100 + i)).ToArray()
         Dim strTarget = Path.Combine(strRoot, "new", "joined.bin")
         Using oForm = ShowMain()
-            oForm.tbcPanels.SelectedIndex = 1
-            For Each strPiece In aPieces
-                oForm.txtNewFile.Text = strPiece
-                oForm.btnAdd.PerformClick()
-            Next
+            AddPieces(oForm, aPieces)
             Assert.Equal({True, False, True}, {oForm.btnUp.Enabled, oForm.btnDown.Enabled, oForm.btnRemove.Enabled})
             oForm.btnUp.PerformClick()
             Assert.Equal({True, True}, {oForm.btnUp.Enabled, oForm.btnDown.Enabled})
@@ -42,10 +38,7 @@ Public Class JoinTests
             Assert.StartsWith("Otázka: Adresář", lstBoxes(0))
             Assert.Equal({aPieces(0), aPieces(2), aPieces(1)}.SelectMany(AddressOf File.ReadAllBytes), File.ReadAllBytes(strTarget))
 
-            For Each strPiece In aPieces.Take(2)
-                oForm.txtNewFile.Text = strPiece
-                oForm.btnAdd.PerformClick()
-            Next
+            AddPieces(oForm, aPieces(0), aPieces(1))
             oForm.txtComposeFile.Text = strTarget
             Assert.True(oForm.btnJoin.Enabled)
             oForm.btnRemove.PerformClick()
@@ -62,18 +55,13 @@ Public Class JoinTests
         Dim strPiece = MakeFile(Path.Combine(strRoot, "a.___"), 100)
         Dim strTarget = Path.Combine(strRoot, "joined.bin")
         Using oForm = ShowMain()
-            oForm.tbcPanels.SelectedIndex = 1
-            For Each strFile In {strPiece, Path.Combine(strRoot, "gone.___")}
-                oForm.txtNewFile.Text = strFile
-                oForm.btnAdd.PerformClick()
-            Next
+            AddPieces(oForm, strPiece, Path.Combine(strRoot, "gone.___"))
             oForm.txtComposeFile.Text = strTarget
             Assert.StartsWith("Chyba: Program nenašel soubor " & Path.Combine(strRoot, "gone.___") & " !", Assert.Single(Answering(DialogResult.Yes, AddressOf oForm.btnJoin.PerformClick)))
             Assert.False(File.Exists(strTarget))
 
             oForm.btnRemove.PerformClick()
-            oForm.txtNewFile.Text = strPiece
-            oForm.btnAdd.PerformClick()
+            AddPieces(oForm, strPiece)
             MakeFile(strTarget, 5)
             Assert.StartsWith("Otázka: Velký soubor", Assert.Single(Answering(DialogResult.No, AddressOf oForm.btnJoin.PerformClick)))
             Assert.Equal(5, New FileInfo(strTarget).Length)

@@ -36,11 +36,7 @@ Public Class SettingsTests
             Assert.Equal(aShort, {oForm.mniDrop1, oForm.mniDrop2, oForm.mniDrop3, oForm.mniDrop4, oForm.mniDrop5}.Select(Function(m) m.Text))
             Assert.True(oForm.mniDropFiles.Visible)
 
-            oForm.tbcPanels.SelectedIndex = 1
-            oForm.txtNewFile.Text = Path.Combine(strRoot, "out1", "a1.___")
-            oForm.btnAdd.PerformClick()
-            oForm.txtNewFile.Text = Path.Combine(strRoot, "out1", "a2.___")
-            oForm.btnAdd.PerformClick()
+            AddPieces(oForm, Path.Combine(strRoot, "out1", "a1.___"), Path.Combine(strRoot, "out1", "a2.___"))
             oForm.txtComposeFile.Text = strTarget
             Answering(DialogResult.Yes, AddressOf oForm.btnJoin.PerformClick)
             Assert.True(oForm.mniCombineFiles.Visible)
