@@ -27,7 +27,7 @@ Public Class clsInfoFile
         'Vytvoření dataových tabulek
         Dim oTable As New DataTable(cstrFile)
         ' Columns are added without a type, so they hold strings; numeric values are turned back
-        ' into numbers with CInt when read.
+        ' into numbers with CInt, or CLng for the file size, when read.
         With oTable.Columns
             .Add(cstrFName)
             .Add(cstrFSize)
@@ -64,7 +64,7 @@ Public Class clsInfoFile
 #Region "Privátní atributy"
     Private strInfoFileName As String = String.Empty
     Private strFileName As String = String.Empty
-    Private intSize As Integer = 0
+    Private intSize As Long = 0
     Private intItemSize As Integer = 0
     Private strUnitSize As String = String.Empty
     Private oData As New DataSet
@@ -91,7 +91,7 @@ Public Class clsInfoFile
     ''' <summary>
     ''' Velikost spojeného souboru
     ''' </summary>
-    Public ReadOnly Property Size() As Integer
+    Public ReadOnly Property Size() As Long
         Get
             Return intSize
         End Get
@@ -154,7 +154,7 @@ Public Class clsInfoFile
     ''' <param name="intNewItemSize">Velikost jednotlivých dílčích / požadovaných souborů</param>
     ''' <param name="strNewUnitSize">Jednotka velikosti dílčího / požadovaného souboru (B, KB, MB, GB)</param>
     ''' <returns>True, pokud se vytvoření informačního byte povedlo , jinak false.</returns>
-    Public Function Create(ByVal strNewFileInfo As String, ByVal strNewFileName As String, ByVal intNewSize As Integer, ByVal intNewItemSize As Integer, ByVal strNewUnitSize As String) As Boolean
+    Public Function Create(ByVal strNewFileInfo As String, ByVal strNewFileName As String, ByVal intNewSize As Long, ByVal intNewItemSize As Integer, ByVal strNewUnitSize As String) As Boolean
         ' Any exception returns False, but the fields set before the failure keep their new
         ' values.
         Try
@@ -211,7 +211,7 @@ Public Class clsInfoFile
             ' Load returns False.
             With oData.Tables(cstrFile).Rows(0)
                 strFileName = CStr(.Item(cstrFName))
-                intSize = CInt(.Item(cstrFSize))
+                intSize = CLng(.Item(cstrFSize))
                 intItemSize = CInt(.Item(cstrFItems))
                 strUnitSize = CStr(.Item(cstrFUnit))
             End With

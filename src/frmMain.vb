@@ -76,8 +76,8 @@ Public Class frmMain
             .Add(cstrKB)
         End With
 
-        ' The minimum of 0 set here is replaced by the unit handler as soon as an index is
-        ' selected.
+        ' The minimum of 0 and the maximum set here are replaced by the unit handler as soon as an
+        ' index is selected.
         With nudSize
             .Maximum = Integer.MaxValue
             .Minimum = 0
@@ -238,9 +238,12 @@ Public Class frmMain
                 End If
                 If blnProcess Then
                     Try
-                        ' The progress bar doubles as the byte counter. Value is the number of
-                        ' bytes already written, and the loop ends when it reaches Maximum.
-                        pgbActual.Maximum = CInt(oFile.Length)
+                        ' lngDone counts the bytes already written, and the loop ends when it
+                        ' reaches the file's length. The progress bar shows it in steps of lngStep
+                        ' bytes, so its Maximum fits an Integer for files over 2 GB too.
+                        Dim lngStep As Long = oFile.Length \ Integer.MaxValue + 1
+                        Dim lngDone As Long = 0
+                        pgbActual.Maximum = CInt(oFile.Length \ lngStep)
                         pgbActual.Minimum = 0
                         pgbActual.Value = 0
                         Dim ctrFile As Integer = 0
@@ -259,11 +262,11 @@ Public Class frmMain
                             oInfoFile = New clsInfoFile
                             ' Records the total length, the chosen size and the unit text. The
                             ' pieces follow through AddItem.
-                            oInfoFile.Create(txtSaveInfoFile.Text, txtFileToDrop.Text.Trim(), pgbActual.Maximum, CInt(nudSize.Value), CType(cboUnitSize.SelectedItem, String))
+                            oInfoFile.Create(txtSaveInfoFile.Text, txtFileToDrop.Text.Trim(), oFile.Length, CInt(nudSize.Value), CType(cboUnitSize.SelectedItem, String))
                         End If
-                        Dim oAFile As New IO.FileStream(txtFileToDrop.Text.Trim(), IO.FileMode.Open)
+                        Dim oAFile As New IO.FileStream(txtFileToDrop.Text.Trim(), IO.FileMode.Open, IO.FileAccess.Read)
                         Dim orA As New IO.BinaryReader(oAFile)
-                        Do While pgbActual.Value < pgbActual.Maximum
+                        Do While lngDone < oFile.Length
                             ctrFile += 1
                             ' Numbers are not zero padded, so joining relies on list order, not on
                             ' sorting by name. CreateNew throws IOException when a piece of that
@@ -273,13 +276,14 @@ Public Class frmMain
                             Dim oBw As New IO.BinaryWriter(oBFile)
                             ' The last piece shrinks to the remainder. Example: 12 MB in 5 MB
                             ' pieces gives 5, 5 and 2 MB.
-                            If intReadSizePerUnit > (pgbActual.Maximum - pgbActual.Value) Then
-                                intReadSizePerUnit = pgbActual.Maximum - pgbActual.Value
+                            If intReadSizePerUnit > (oFile.Length - lngDone) Then
+                                intReadSizePerUnit = CInt(oFile.Length - lngDone)
                             End If
                             Dim aBuffer(0 To intReadSizePerUnit - 1) As Byte
                             orA.Read(aBuffer, 0, intReadSizePerUnit)
                             oBw.Write(aBuffer)
-                            pgbActual.Value += intReadSizePerUnit
+                            lngDone += intReadSizePerUnit
+                            pgbActual.Value = CInt(lngDone \ lngStep)
                             oBw.Close()
                             oBFile.Close()
                             If chkSaveInfoFile.Checked Then
@@ -450,6 +454,8 @@ Public Class frmMain
         Dim blnProcess As Boolean = True
         Dim ctrFile As Integer
         Dim oFile As IO.FileInfo
+        ' The pieces' total in bytes; a Long, as it can pass 2 GB.
+        Dim lngSize As Long
         pgbActual.Minimum = 0
         pgbActual.Value = 0
         pgbActual.Maximum = 0
@@ -459,10 +465,13 @@ Public Class frmMain
             oFile = New IO.FileInfo(CType(lstFiles.Items.Item(ctrFile), String))
             blnProcess = oFile.Exists
             If blnProcess Then
-                pgbActual.Maximum = CInt(pgbActual.Maximum + oFile.Length)
+                lngSize += oFile.Length
             End If
             ctrFile += 1
         Loop
+        ' The progress bar counts in steps of lngStep bytes, so its Maximum fits an Integer.
+        Dim lngStep As Long = lngSize \ Integer.MaxValue + 1
+        pgbActual.Maximum = CInt(lngSize \ lngStep)
 
         If blnProcess Then
             oFile = New IO.FileInfo(txtComposeFile.Text.Trim())
@@ -490,18 +499,20 @@ Public Class frmMain
 
                 If blnProcess Then
                     Try
+                        Dim lngDone As Long = 0
                         Dim oBFile As New IO.FileStream(txtComposeFile.Text.Trim(), IO.FileMode.CreateNew)
                         Dim obw As New IO.BinaryWriter(oBFile)
                         ctrFile = 0
                         ' Ends when the byte count reaches the sum from the first pass. Each piece
                         ' is read whole into one buffer of its own length.
-                        Do While pgbActual.Value < pgbActual.Maximum
-                            Dim oAFile As New IO.FileStream(CType(lstFiles.Items.Item(ctrFile), String), IO.FileMode.Open)
+                        Do While lngDone < lngSize
+                            Dim oAFile As New IO.FileStream(CType(lstFiles.Items.Item(ctrFile), String), IO.FileMode.Open, IO.FileAccess.Read)
                             Dim oar As New IO.BinaryReader(oAFile)
                             Dim aBuffer(0 To CInt(oAFile.Length - 1)) As Byte
                             oar.Read(aBuffer, 0, CInt(oAFile.Length))
                             obw.Write(aBuffer)
-                            pgbActual.Value = CInt(pgbActual.Value + oAFile.Length)
+                            lngDone += oAFile.Length
+                            pgbActual.Value = CInt(lngDone \ lngStep)
                             oar.Close()
                             oAFile.Close()
                             ctrFile += 1
@@ -538,14 +549,17 @@ Public Class frmMain
     End Sub
 
     Private Sub cboUnitSize_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboUnitSize.SelectedIndexChanged
-        ' Index 1 is kB. kB has a minimum of 10 and MB a minimum of 1.
+        ' Index 1 is kB. kB has a minimum of 10 and MB a minimum of 1. The maximum keeps the piece
+        ' size in bytes within an Integer, as btnDrop_Click computes it.
         If cboUnitSize.SelectedIndex = 1 Then
             If nudSize.Value < 10 Then
                 nudSize.Value = 10
             End If
             nudSize.Minimum = 10
+            nudSize.Maximum = Integer.MaxValue \ 1024
         Else
             nudSize.Minimum = 1
+            nudSize.Maximum = Integer.MaxValue \ 1048576
         End If
     End Sub
 
@@ -642,11 +656,11 @@ Public Class frmMain
             oRegistryKey = oOptionsKey
             With oRegistryKey
                 If .ValueCount > 0 Then
-                    ' Size is set before the unit. Selecting kB afterwards lifts a value below 10
-                    ' to the kB minimum.
+                    ' The unit is set before the size, so a kB size above the MB maximum is not
+                    ' refused.
+                    cboUnitSize.SelectedIndex = CInt(.GetValue(cstrROUnit, 0))
                     nudSize.Value = CInt(.GetValue(cstrROHowMany, cintMinKB))
                     tbcPanels.SelectedIndex = CInt(.GetValue(cstrROActivePanel, 0))
-                    cboUnitSize.SelectedIndex = CInt(.GetValue(cstrROUnit, 0))
                 End If
                 .Close()
             End With

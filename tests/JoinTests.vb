@@ -17,9 +17,53 @@ Public Class JoinTests
             Assert.Equal(strOut & "\movie.avi", oForm.txtComposeFile.Text)
             Assert.Equal({strOut & "\movie1.___", strOut & "\movie2.___", strOut & "\movie3.___"}, oForm.lstFiles.Items.Cast(Of String))
             oForm.txtComposeFile.Text = strTarget
-            Assert.StartsWith("Informace:", Assert.Single(Answering(DialogResult.Yes, AddressOf oForm.btnJoin.PerformClick)))
+            ' Another program holds a piece open for reading and lets others only read it.
+            Using oReader As New FileStream(Path.Combine(strOut, "movie1.___"), FileMode.Open, FileAccess.Read, FileShare.Read)
+                Assert.StartsWith("Informace:", Assert.Single(Answering(DialogResult.Yes, AddressOf oForm.btnJoin.PerformClick)))
+            End Using
         End Using
         Assert.Equal(File.ReadAllBytes(strSource), File.ReadAllBytes(strTarget))
+    End Sub
+
+    <Fact>
+    Public Sub FileOver2GBSplitsAndJoinsBack()
+        Dim strRoot = NewFolder()
+        Dim strSource = Path.Combine(strRoot, "big.bin")
+        Dim strOut = Path.Combine(strRoot, "out")
+        Dim strTarget = Path.Combine(strRoot, "joined.bin")
+        Dim lngLength As Long = 2147483648L + 100
+        Dim aMarks = {0L, 1073741823L, 1073741824L, lngLength - 1}
+        Using oSource = File.Create(strSource)
+            oSource.SetLength(lngLength)
+            For Each lngMark In aMarks
+                oSource.Position = lngMark
+                oSource.WriteByte(CByte(1 + lngMark Mod 250))
+            Next
+        End Using
+        Try
+            Using oForm = ShowMain()
+                oForm.txtFileToDrop.Text = strSource
+                oForm.txtDestinationFolder.Text = strOut
+                oForm.nudSize.Value = 1024
+                oForm.chkSaveInfoFile.Checked = True
+                Assert.StartsWith("Informace:", Answering(DialogResult.Yes, AddressOf oForm.btnDrop.PerformClick)(1))
+                Assert.Equal({1073741824L, 1073741824L, 100L}, {1, 2, 3}.Select(Function(i) New FileInfo(Path.Combine(strOut, "big" & i & ".___")).Length))
+                oForm.tbcPanels.SelectedIndex = 1
+                oForm.txtInfoFile.Text = Path.Combine(strOut, "big.xml")
+                Assert.Empty(Answering(DialogResult.Yes, AddressOf oForm.btnReadInfoFile.PerformClick))
+                oForm.txtComposeFile.Text = strTarget
+                Assert.StartsWith("Informace:", Assert.Single(Answering(DialogResult.Yes, AddressOf oForm.btnJoin.PerformClick)))
+            End Using
+            Using oTarget = File.OpenRead(strTarget)
+                Assert.Equal(lngLength, oTarget.Length)
+                For Each lngMark In aMarks
+                    oTarget.Position = lngMark
+                    Assert.Equal(1 + lngMark Mod 250, oTarget.ReadByte())
+                Next
+            End Using
+        Finally
+            Directory.Delete(strRoot, True)
+        End Try
     End Sub
 
     <Fact>

@@ -8,13 +8,13 @@ Public Class SettingsTests
         Using oForm = ShowMain()
             oForm.tbcPanels.SelectedIndex = 1
             oForm.cboUnitSize.SelectedIndex = 1
-            oForm.nudSize.Value = 25
+            oForm.nudSize.Value = 5000
             oForm.Location = New Drawing.Point(40, 30)
             oForm.Size = New Drawing.Size(800, 500)
             oForm.Close()
         End Using
         Using oForm = ShowMain(False)
-            Assert.Equal({"1", "1", "25"}, {oForm.tbcPanels.SelectedIndex.ToString, oForm.cboUnitSize.SelectedIndex.ToString, oForm.nudSize.Value.ToString})
+            Assert.Equal({"1", "1", "5000"}, {oForm.tbcPanels.SelectedIndex.ToString, oForm.cboUnitSize.SelectedIndex.ToString, oForm.nudSize.Value.ToString})
             Assert.Equal(New Drawing.Rectangle(40, 30, 800, 500), oForm.Bounds)
             Assert.Equal(FormWindowState.Normal, oForm.WindowState)
         End Using

@@ -8,7 +8,8 @@ Public Class SplitTests
         Dim strRoot = NewFolder()
         Dim strSource = MakeFile(Path.Combine(strRoot, "movie.avi"), 25000)
         Dim strOut = Path.Combine(strRoot, "out")
-        Using oForm = ShowMain()
+        ' Another program holds the source open for reading and lets others only read it.
+        Using oForm = ShowMain(), oReader As New FileStream(strSource, FileMode.Open, FileAccess.Read, FileShare.Read)
             Dim lstBoxes = Split(oForm, strSource, strOut)
             Assert.Equal(2, lstBoxes.Count)
             Assert.StartsWith("Informace:", lstBoxes(1))
@@ -51,6 +52,11 @@ Public Class SplitTests
             lstBoxes = Answering(DialogResult.No, AddressOf oForm.btnDrop.PerformClick)
             Assert.StartsWith("Otázka: Cílový adresář " & strRoot & " pro uložení dílčích souborů není prázdný!", Assert.Single(lstBoxes))
             Assert.False(File.Exists(Path.Combine(strRoot, "big1.___")))
+
+            ' 2048 MB typed into the spinner would not fit an Integer byte count.
+            oForm.cboUnitSize.SelectedIndex = 0
+            oForm.nudSize.Text = "2048"
+            Assert.StartsWith("Chyba: Soubor je zbytečné rozdělovat", Assert.Single(Answering(DialogResult.Yes, AddressOf oForm.btnDrop.PerformClick)))
         End Using
     End Sub
 End Class
