@@ -237,6 +237,8 @@ Public Class frmMain
                     End If
                 End If
                 If blnProcess Then
+                    ' Declared outside Try, so Finally closes what an error leaves open.
+                    Dim oAFile As IO.FileStream = Nothing, oBFile As IO.FileStream = Nothing
                     Try
                         ' lngDone counts the bytes already written, and the loop ends when it
                         ' reaches the file's length. The progress bar shows it in steps of lngStep
@@ -264,7 +266,7 @@ Public Class frmMain
                             ' pieces follow through AddItem.
                             oInfoFile.Create(txtSaveInfoFile.Text, txtFileToDrop.Text.Trim(), oFile.Length, CInt(nudSize.Value), CType(cboUnitSize.SelectedItem, String))
                         End If
-                        Dim oAFile As New IO.FileStream(txtFileToDrop.Text.Trim(), IO.FileMode.Open, IO.FileAccess.Read)
+                        oAFile = New IO.FileStream(txtFileToDrop.Text.Trim(), IO.FileMode.Open, IO.FileAccess.Read)
                         Dim orA As New IO.BinaryReader(oAFile)
                         Do While lngDone < oFile.Length
                             ctrFile += 1
@@ -272,7 +274,7 @@ Public Class frmMain
                             ' sorting by name. CreateNew throws IOException when a piece of that
                             ' name already exists, so continuing into a non-empty folder can still
                             ' stop here.
-                            Dim oBFile As New IO.FileStream(txtDestinationFolder.Text & strAName & ctrFile.ToString & cstrExtension, IO.FileMode.CreateNew)
+                            oBFile = New IO.FileStream(txtDestinationFolder.Text & strAName & ctrFile.ToString & cstrExtension, IO.FileMode.CreateNew)
                             Dim oBw As New IO.BinaryWriter(oBFile)
                             ' The last piece shrinks to the remainder. Example: 12 MB in 5 MB
                             ' pieces gives 5, 5 and 2 MB.
@@ -310,8 +312,10 @@ Public Class frmMain
                         MessageBox.Show(Me, "Došlo k neočekávané a blíže nespecifikované chybě, která zabránila dokončení požadované činnosti!", "Chyba", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Finally
                         ' Runs on both success and failure, so the next operation starts from
-                        ' zero.
+                        ' zero and no file stays open.
                         pgbActual.Value = 0
+                        If Not oAFile Is Nothing Then oAFile.Close()
+                        If Not oBFile Is Nothing Then oBFile.Close()
                     End Try
                 End If
 
@@ -480,7 +484,12 @@ Public Class frmMain
                 If blnProcess Then
                     ' The existing file is deleted after confirmation because CreateNew below
                     ' refuses an existing file.
-                    oFile.Delete()
+                    Try
+                        oFile.Delete()
+                    Catch
+                        MessageBox.Show(Me, "Velký soubor " & oFile.FullName & " se nepodařilo přepsat!", "Chyba", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        blnProcess = False
+                    End Try
                 End If
             Else
                 blnProcess = True
@@ -493,20 +502,27 @@ Public Class frmMain
                 Else
                     blnProcess = (MessageBox.Show(Me, "Adresář " & oDestinationFolder.FullName & " pro umístění velkého cílového souboru neexistuje!" & vbCrLf & "Chcete jej vytvořit?", "Otázka", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes)
                     If blnProcess Then
-                        IO.Directory.CreateDirectory(oDestinationFolder.FullName)
+                        Try
+                            IO.Directory.CreateDirectory(oDestinationFolder.FullName)
+                        Catch
+                            MessageBox.Show(Me, "Adresář " & oDestinationFolder.FullName & " pro umístění velkého cílového souboru se nepodařilo vytvořit!", "Chyba", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            blnProcess = False
+                        End Try
                     End If
                 End If
 
                 If blnProcess Then
+                    ' Declared outside Try, so Finally closes what an error leaves open.
+                    Dim oAFile As IO.FileStream = Nothing, oBFile As IO.FileStream = Nothing
                     Try
                         Dim lngDone As Long = 0
-                        Dim oBFile As New IO.FileStream(txtComposeFile.Text.Trim(), IO.FileMode.CreateNew)
+                        oBFile = New IO.FileStream(txtComposeFile.Text.Trim(), IO.FileMode.CreateNew)
                         Dim obw As New IO.BinaryWriter(oBFile)
                         ctrFile = 0
                         ' Ends when the byte count reaches the sum from the first pass. Each piece
                         ' is read whole into one buffer of its own length.
                         Do While lngDone < lngSize
-                            Dim oAFile As New IO.FileStream(CType(lstFiles.Items.Item(ctrFile), String), IO.FileMode.Open, IO.FileAccess.Read)
+                            oAFile = New IO.FileStream(CType(lstFiles.Items.Item(ctrFile), String), IO.FileMode.Open, IO.FileAccess.Read)
                             Dim oar As New IO.BinaryReader(oAFile)
                             Dim aBuffer(0 To CInt(oAFile.Length - 1)) As Byte
                             oar.Read(aBuffer, 0, CInt(oAFile.Length))
@@ -534,6 +550,8 @@ Public Class frmMain
                         MessageBox.Show(Me, "Došlo k neočekávané a blíže nespecifikované chybě, která zabránila dokončení požadované činnosti!", "Chyba", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Finally
                         pgbActual.Value = 0
+                        If Not oAFile Is Nothing Then oAFile.Close()
+                        If Not oBFile Is Nothing Then oBFile.Close()
                     End Try
                 End If
             End If
