@@ -64,7 +64,7 @@ Public Class clsInfoFile
 #Region "Privátní atributy"
     Private strInfoFileName As String = String.Empty
     Private strFileName As String = String.Empty
-    Private intSize As Long = 0
+    Private lngSize As Long = 0
     Private intItemSize As Integer = 0
     Private strUnitSize As String = String.Empty
     Private oData As New DataSet
@@ -93,7 +93,7 @@ Public Class clsInfoFile
     ''' </summary>
     Public ReadOnly Property Size() As Long
         Get
-            Return intSize
+            Return lngSize
         End Get
     End Property
 
@@ -150,11 +150,11 @@ Public Class clsInfoFile
     ''' </summary>
     ''' <param name="strNewFileInfo">U informačního souboru, který chci vytvořit</param>
     ''' <param name="strNewFileName">Jméno spojeného souboru</param>
-    ''' <param name="intNewSize">Velikost spojeného souboru</param>
+    ''' <param name="lngNewSize">Velikost spojeného souboru</param>
     ''' <param name="intNewItemSize">Velikost jednotlivých dílčích / požadovaných souborů</param>
     ''' <param name="strNewUnitSize">Jednotka velikosti dílčího / požadovaného souboru (B, KB, MB, GB)</param>
     ''' <returns>True, pokud se vytvoření informačního byte povedlo , jinak false.</returns>
-    Public Function Create(ByVal strNewFileInfo As String, ByVal strNewFileName As String, ByVal intNewSize As Long, ByVal intNewItemSize As Integer, ByVal strNewUnitSize As String) As Boolean
+    Public Function Create(ByVal strNewFileInfo As String, ByVal strNewFileName As String, ByVal lngNewSize As Long, ByVal intNewItemSize As Integer, ByVal strNewUnitSize As String) As Boolean
         ' Any exception returns False, but the fields set before the failure keep their new
         ' values.
         Try
@@ -169,8 +169,8 @@ Public Class clsInfoFile
             With dr
                 .Item(cstrFName) = fi.Name
                 strFileName = fi.Name
-                intSize = intNewSize
-                .Item(cstrFSize) = intNewSize
+                lngSize = lngNewSize
+                .Item(cstrFSize) = lngNewSize
                 intItemSize = intNewItemSize
                 .Item(cstrFItems) = intNewItemSize
                 strUnitSize = strNewUnitSize
@@ -211,7 +211,7 @@ Public Class clsInfoFile
             ' Load returns False.
             With oData.Tables(cstrFile).Rows(0)
                 strFileName = CStr(.Item(cstrFName))
-                intSize = CLng(.Item(cstrFSize))
+                lngSize = CLng(.Item(cstrFSize))
                 intItemSize = CInt(.Item(cstrFItems))
                 strUnitSize = CStr(.Item(cstrFUnit))
             End With
