@@ -570,13 +570,13 @@ Public Class frmMain
         ' Index 1 is kB. kB has a minimum of 10 and MB a minimum of 1. The maximum keeps the piece
         ' size in bytes within an Integer, as btnDrop_Click computes it.
         If cboUnitSize.SelectedIndex = 1 Then
-            If nudSize.Value < 10 Then
-                nudSize.Value = 10
+            If nudSize.Value < cintMinKB Then
+                nudSize.Value = cintMinKB
             End If
-            nudSize.Minimum = 10
+            nudSize.Minimum = cintMinKB
             nudSize.Maximum = Integer.MaxValue \ 1024
         Else
-            nudSize.Minimum = 1
+            nudSize.Minimum = cintMinOthers
             nudSize.Maximum = Integer.MaxValue \ 1048576
         End If
     End Sub
