@@ -646,7 +646,6 @@ Public Class frmMain
 
     Private Sub ReadRegistryInfo()
 
-        Dim oRegistryKey As RegistryKey
         Dim oRWindowKey As RegistryKey
         Dim oOptionsKey As RegistryKey
         Dim oRFilesKey As RegistryKey
@@ -671,8 +670,7 @@ Public Class frmMain
 
         oOptionsKey = Registry.CurrentUser.CreateSubKey(cstrROptions)
         If Not oOptionsKey Is Nothing Then
-            oRegistryKey = oOptionsKey
-            With oRegistryKey
+            With oOptionsKey
                 If .ValueCount > 0 Then
                     ' The unit is set before the size, so a kB size above the MB maximum is not
                     ' refused.
@@ -682,13 +680,12 @@ Public Class frmMain
                 End If
                 .Close()
             End With
-            oRegistryKey = Nothing
+            oOptionsKey = Nothing
         End If
 
         oRFilesKey = Registry.CurrentUser.CreateSubKey(cstrRFiles)
         If Not oRFilesKey Is Nothing Then
-            oRegistryKey = oRFilesKey
-            With oRegistryKey
+            With oRFilesKey
                 If .ValueCount > 0 Then
                     aUnionFiles(0) = CStr(.GetValue(cstrRFUnion1, String.Empty))
                     aUnionFiles(1) = CStr(.GetValue(cstrRFUnion2, String.Empty))
@@ -703,7 +700,7 @@ Public Class frmMain
                 End If
                 .Close()
             End With
-            oRegistryKey = Nothing
+            oRFilesKey = Nothing
             ' Called even with no stored files, so empty slots are hidden.
             SetDivideMenuText()
             SetUnionMenuText()
@@ -712,7 +709,6 @@ Public Class frmMain
 
     Private Sub SaveRegistryInfo()
 
-        Dim oRegistryKey As RegistryKey
         Dim oRWindowKey As RegistryKey
         Dim oOptionsKey As RegistryKey
         Dim oRFilesKey As RegistryKey
@@ -735,21 +731,19 @@ Public Class frmMain
 
         oOptionsKey = Registry.CurrentUser.OpenSubKey(cstrROptions, True)
         If Not oOptionsKey Is Nothing Then
-            oRegistryKey = oOptionsKey
-            With oRegistryKey
+            With oOptionsKey
                 .SetValue(cstrROActivePanel, tbcPanels.SelectedIndex.ToString)
                 ' Stored as an index, so it depends on the MB-then-kB item order.
                 .SetValue(cstrROUnit, cboUnitSize.SelectedIndex)
                 .SetValue(cstrROHowMany, nudSize.Value.ToString)
                 .Close()
             End With
-            oRegistryKey = Nothing
+            oOptionsKey = Nothing
         End If
 
         oRFilesKey = Registry.CurrentUser.OpenSubKey(cstrRFiles, True)
         If Not oRFilesKey Is Nothing Then
-            oRegistryKey = oRFilesKey
-            With oRegistryKey
+            With oRFilesKey
                 .SetValue(cstrRFUnion1, aUnionFiles(0))
                 .SetValue(cstrRFUnion2, aUnionFiles(1))
                 .SetValue(cstrRFUnion3, aUnionFiles(2))
@@ -762,7 +756,7 @@ Public Class frmMain
                 .SetValue(cstrRFDivide5, aDivideFiles(4))
                 .Close()
             End With
-            oRegistryKey = Nothing
+            oRFilesKey = Nothing
         End If
     End Sub
 
