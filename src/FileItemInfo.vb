@@ -1,8 +1,6 @@
 Option Strict On
 Option Explicit On
 
-Imports System.DirectoryServices, System.Runtime.InteropServices.Marshal, System.Text
-
 ''' <summary>
 ''' One entry of the parts table as returned by the indexer of clsInfoFile; ItemIndex is the
 ''' stored order of the part, not its row position.
