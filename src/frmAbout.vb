@@ -37,7 +37,7 @@ Public Class frmAbout
             txtLicence.Text &= "3. Program je možné distribuovat výhradně jako celek včetně nápovědy jako dílo jeho autora - ExampleTools. Není možné jej vydávat za dílo jiné fyzické nebo právnické osoby." & Chr(13) & Chr(10)
             txtLicence.Text &= "4. Autor programu není odpovědný za případné škody způsobené použitím programu."
         End If
-        lblVersion.Text = "Verze: " & Application.ProductVersion.ToString
+        lblVersion.Text = "Verze: " & Application.ProductVersion
         'Prolikvi radek s linkem na tvurce
         lnlCreator.Links.Add(0, lnlCreator.Text.Length, "www.exampletools.example")
     End Sub
