@@ -1,4 +1,4 @@
-Imports System.IO, System.Reflection
+Imports System.IO
 
 ''' <summary>
 ''' Formulář obsahující základní informace o programu a autorovi.
